@@ -77,7 +77,7 @@ Friend Class frmDefineSetting
                 Dim mdls As Model.Other.Define.SettingInfoCollection = dg.DataSource
                 ' The grid is reloaded only after a successful save; on failure the user's edits
                 ' stay on screen.
-                If Bll.SaveSetting(mdls) = Common.ExecResult.Success Then ShowData()
+                If Bll.SaveSetting(mdls) = Common.ExecResult.成功 Then ShowData()
             Case TbtnContent.Name
                 Dim mdl As Model.Other.Define.SettingInfo = dg.CurrentRow.DataBoundItem
                 ' Fields that cannot have a value list are ignored without any message.

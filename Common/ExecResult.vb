@@ -1,0 +1,4 @@
+Public Enum ExecResult
+    成功
+    失败
+End Enum
