@@ -133,9 +133,16 @@ Friend Class frmDefineContent
         If Trim(mdl.A04_cValue) = "" Then
             Return
         End If
+        Dim stored As ContentInfo = defineBll.getContentInfoCollection(DefineId).byValue(mdl.A04_cValue)
+        ' A value typed into a new row that a stored row already has is refused and cleared.
+        If stored IsNot Nothing AndAlso dg1.Columns(e.ColumnIndex) Is colValue Then
+            Common.Debug.myMsg("值[" & mdl.A04_cValue & "]重复", "提示")
+            dg1(e.ColumnIndex, e.RowIndex).Value = ""
+            Return
+        End If
         ' Saving deletes the row with the same value and then inserts it again, so a changed code
-        ' replaces the stored row.
+        ' replaces the stored row. If the insert fails, the stored row is put back.
         defineBll.DeleteContentInfo(DefineId, mdl.A04_cValue)
-        defineBll.InsertContentInfo(mdl)
+        If defineBll.InsertContentInfo(mdl) <> Common.ExecResult.成功 AndAlso stored IsNot Nothing Then defineBll.InsertContentInfo(stored)
     End Sub
 End Class

@@ -84,6 +84,7 @@ Friend Class frmDefineSetting
                 If Not Model.Constant.DefineId.CanSetContent(mdl.A01_cDefineId) Then Exit Select
                 Dim f As New frmDefineContent(mdl.A01_cDefineId)
                 f.ShowDialog()
+                f.Dispose()
             Case TbtnRefresh.Name
                 ShowData()
             Case TbtnExit.Name

@@ -11,6 +11,7 @@ Public Class DefineTests
     Private ReadOnly Messages As New List(Of String)
     Private WithEvents Answerer As New Timer With {.Interval = 100}
     Private Reply As DialogResult
+    Private Answered As Form
 
     Public Sub New()
         For Each file As String In {"DefineSetting.xml", "DefineContent.xml"}
@@ -28,6 +29,7 @@ Public Class DefineTests
     Private Sub Answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Answerer.Tick
         Dim f As Form = Application.OpenForms(Application.OpenForms.Count - 1)
         If Not f.Modal Then Return
+        Answered = f
         Dim text As Reflection.FieldInfo = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Messages.Add(If(text Is Nothing, f.Text, text.GetValue(f)))
         f.DialogResult = Reply
@@ -73,6 +75,7 @@ Public Class DefineTests
         frm.dg.CurrentCell = frm.dg(0, 0)
         Click(frm.TS, frm.TbtnContent)
         Assert.Equal({"档案"}, Messages)
+        Assert.True(Answered.IsDisposed)
         Click(frm.TS, frm.TbtnExit)
         Assert.True(frm.IsDisposed)
     End Sub
@@ -133,6 +136,12 @@ Public Class DefineTests
         Assert.False(Type(frm.dg1, frm.colValue, 0, "绿色"))
         Assert.True(Type(frm.dg1, frm.colCode, 0, "R"))
         Assert.Equal("R", Bll.getContentInfoCollection(DefineId.Free01).byValue("红色").A03_cCode)
+        Click(frm.TS, frm.TS.TDefine1)
+        Answer(DialogResult.OK)
+        Type(frm.dg1, frm.colValue, 1, "红色")
+        Assert.Equal({"值[红色]重复"}, Messages)
+        Assert.Equal("", frm.dg1(frm.colValue.Index, 1).Value)
+        Assert.Equal("R", Bll.getContentInfoCollection(DefineId.Free01).Single.A03_cCode)
         frm.Close()
     End Sub
 
