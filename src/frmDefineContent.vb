@@ -86,7 +86,7 @@ Friend Class frmDefineContent
                 End If
             Case TS.TDefine3.Name
                 If dg1.CurrentRow IsNot Nothing Then
-                    Dim result As MsgBoxResult = Common.Functions.Speer("确认要删除该行", "提示")
+                    Dim result As MsgBoxResult = Common.Functions.Confirm("确认要删除该行", "提示")
                     If result = MsgBoxResult.Yes Then
                         Dim defineBll As New BLL.Other.Define
                         Dim mdl As ContentInfo = dg1.CurrentRow.DataBoundItem
