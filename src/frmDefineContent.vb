@@ -119,8 +119,7 @@ Friend Class frmDefineContent
         If dgc Is colValue Then
             Dim mdl As ContentInfo = dg1.CurrentRow.DataBoundItem
             Dim defineBll As New BLL.Other.Define
-            If defineBll.getContentInfoCollection(DefineId).byValue(mdl.A04_cValue) Is Nothing Then
-            Else
+            If defineBll.getContentInfoCollection(DefineId).byValue(mdl.A04_cValue) IsNot Nothing Then
                 e.Cancel = True
             End If
         End If
